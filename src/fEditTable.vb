@@ -21,7 +21,7 @@ Public Class fEditTable
         ' Array positions are the type codes stored in slot 1 of each field code. EditCampos reads
         ' the SQL type name by this index.
         mNomeTipodeDados(0) = "Int"      'Identity
-        mNomeTipodeDados(1) = "Big Int"  'Identity, Unique, Not Null
+        mNomeTipodeDados(1) = "BigInt"   'Identity, Unique, Not Null
         mNomeTipodeDados(2) = "Numeric"         'Precision, Scale, Unique, Not Null
         mNomeTipodeDados(3) = "SmallInt" 'Identity, Unique, Not Null
         mNomeTipodeDados(4) = "TinyInt"  'Identity, Unique, Not Null
