@@ -16,6 +16,7 @@ Public Class fview
     Public mMatrizQueries(0) As String
     Public mQueryAtiva As Integer = 0
     Public ConnTemp As New SqlCeConnection
+    Public mRDAPWS As String = ""
 
     '*** RDA
     Private Sub CarregaComboRDA(ByVal pDefault As String)
@@ -70,6 +71,10 @@ Public Class fview
             ' Non-RDA mode drops the RDA tab, leaving the Query tab at index 0. bRDA_NextStep's
             ' SelectTab(1) needs both tabs, which exist only in RDA mode.
             Me.Tabs_Geral.TabPages.RemoveAt(0)
+            ' Under Mono the page left after removing the selected one stays hidden until it is
+            ' selected again.
+            Me.Tabs_Geral.SelectedIndex = -1
+            Me.Tabs_Geral.SelectedIndex = 0
         End If
 
         ' This runs after the mode branch and overrides its mDownloadOpen setting: only
@@ -263,13 +268,14 @@ Public Class fview
                 engine.CreateDatabase()
             End If
             ConnTemp = New SqlCeConnection("Data Source=" & System.IO.Directory.GetCurrentDirectory() & "\tempsdf.sdf;Password=" & lPassword)
-            ' Only the temporary mode sets gRDAPWS here. When writing to the open database,
-            ' Connect_RDAServer uses whatever gRDAPWS already holds.
-            gRDAPWS = Encript(lPassword, 9)
+            ' The temporary database's password is kept for this form only, so gRDAPWS still
+            ' holds the open database's password for a later pull into it.
+            mRDAPWS = Encript(lPassword, 9)
         Else
             ' ConnTemp becomes the same object as Conn, so the pulled table is written into the
             ' open database.
             ConnTemp = Conn
+            mRDAPWS = gRDAPWS
         End If
 
         lTemp = RDATableName()
@@ -399,8 +405,8 @@ MostraStatus:
             rda.InternetUrl = Me.mURL.Text
             ' Built from ConnTemp, so ConnTemp must already point at the target database;
             ' Query_Remote_Select assigns it before calling here. The password is decoded with key
-            ' 9, which must match the Encript call that stored gRDAPWS.
-            rda.LocalConnectionString = "Data Source=" & ConnTemp.DataSource.ToLowerInvariant & ";Password=" & Decript(gRDAPWS, 9)
+            ' 9, which must match the Encript call that stored mRDAPWS.
+            rda.LocalConnectionString = "Data Source=" & ConnTemp.DataSource.ToLowerInvariant & ";Password=" & Decript(mRDAPWS, 9)
 
         Catch ex As Exception
             Return False
