@@ -123,7 +123,7 @@ Public Class fview
             '*** <enter> após ponteiro.
             '*** ------------
 
-            lQueryParts = Split(Replace(Me.mBoxQuery.Text, vbCrLf, ""), ";")
+            lQueryParts = Split(Replace(Me.mBoxQuery.Text, vbLf, " "), ";")
             For i = 0 To UBound(lQueryParts)
                 ' After trimming, empty parts are skipped, such as the one after a trailing ';'.
                 ' Parts starting with "--" are skipped too, and so is any statement in the same
