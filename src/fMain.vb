@@ -100,7 +100,7 @@ Public Class fMain
         'Opções de linha de comando..
         Try
             ' The whole argument string is taken as one file path and no password is passed. Any
-            ' failure here is swallowed by the empty Catch.
+            ' other failure here says the file can not be open.
             Dim linhaComando As String = Command.ToString
 
             Dim ArquivoSDF As String = ""
@@ -113,6 +113,7 @@ Public Class fMain
             End If
 
         Catch
+            MessageBox.Show(Erro(2), gNomeAplicativo, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
         End Try
 
     End Sub
@@ -125,7 +126,9 @@ Public Class fMain
     Public Function OpenSDF(ByVal pDatabase As String, ByVal pPassword As String) As Boolean
 
         Dim txtSenha As String = ""
-        ' Cleared first so that a failed open leaves no password from an earlier file.
+        ' The open file's connection and password are kept, and a failed open puts them back.
+        Dim lConnAberta As SqlCeConnection = Conn
+        Dim lRDAPWSAberta As String = gRDAPWS
         gRDAPWS = ""
 
         If pPassword.Length > 0 Then
@@ -160,6 +163,8 @@ Public Class fMain
                     End If
                 End If
 
+                ' The file that was open stays open.
+                Conn = lConnAberta : gRDAPWS = lRDAPWSAberta
                 Return False
 
             End Try
@@ -187,6 +192,7 @@ Public Class fMain
         mMenu_QueryAnalyzer.Enabled = True
 
         mStatus_StatusConexao.Text = "Connected at " & pDatabase
+        gOpenFile = pDatabase
         mStatus_StatusConexao.ForeColor = Color.Blue
 
         Return True
@@ -265,14 +271,12 @@ Public Class fMain
     Public Sub Menu_Open()
 
         If mFile.ShowDialog(Me) = DialogResult.OK Then
-            ' Picking the file that is already open does nothing. gOpenFile is set only here, so
-            ' files opened by drag-drop or from the command line are not remembered for this
-            ' check.
+            ' Picking the file that is already open does nothing. OpenSDF sets gOpenFile once a
+            ' file has opened, whichever way it was opened.
             If mFile.FileName = gOpenFile Or mFile.FileName.Length = 0 Then
                 Exit Sub
             End If
-            gOpenFile = mFile.FileName
-            OpenSDF(gOpenFile, "")
+            OpenSDF(mFile.FileName, "")
         End If
 
     End Sub
@@ -402,7 +406,7 @@ Public Class fMain
         ' Callers of Menu_Query set gRDA themselves, and this path resets it before a local view.
         gRDA = False
         If mTabelas.SelectedItems.Count = 0 Then Exit Sub
-        gNomeTabela = "[" & mTabelas.SelectedItems(0).Text & "]"
+        gNomeTabela = "[" & mTabelas.SelectedItems(0).Text.Replace("]", "]]") & "]"
         Dim view As New fview
         view.Show()
     End Sub
@@ -443,20 +447,26 @@ Public Class fMain
 
     Public Sub ListaTabelas()
         Dim x As Integer
-        ' The list is emptied before Open, so if the open fails the list stays empty.
+        ' The list is emptied before Open, so if the open fails the list stays empty and the
+        ' user is told the file can not be accessed.
         mTabelas.Items.Clear()
 
-        Conn.Open()
-        Dim dta As New SqlCeDataAdapter("SELECT * FROM INFORMATION_SCHEMA.TABLES", Conn)
-        Dim dts As New DataSet
-        dta.Fill(dts)
+        Try
+            Conn.Open()
+            Dim dta As New SqlCeDataAdapter("SELECT * FROM INFORMATION_SCHEMA.TABLES", Conn)
+            Dim dts As New DataSet
+            dta.Fill(dts)
 
-        For x = 0 To dts.Tables(0).Rows.Count - 1
-            ' Column 2 of INFORMATION_SCHEMA.TABLES is TABLE_NAME. Image 0 is table.png.
-            mTabelas.Items.Add(dts.Tables(0).Rows(x).Item(2).ToString, 0)
-        Next
+            For x = 0 To dts.Tables(0).Rows.Count - 1
+                ' Column 2 of INFORMATION_SCHEMA.TABLES is TABLE_NAME. Image 0 is table.png.
+                mTabelas.Items.Add(dts.Tables(0).Rows(x).Item(2).ToString, 0)
+            Next
 
-        Conn.Close()
+        Catch ExcSQL As SqlCeException
+            MessageBox.Show(Erro(1), gNomeAplicativo, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly, False)
+        Finally
+            Conn.Close()
+        End Try
     End Sub
 
     Private Sub mTabelas_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles mTabelas.DragDrop

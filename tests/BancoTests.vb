@@ -53,31 +53,33 @@ Public Class BancoTests
                   Dim lMain = Principal()
                   Dim lArquivo = NovoBanco("segredo")
                   Executar("create table dados (a int)")
-                  NovoBanco() ' another file is open meanwhile
-                  Dim lSenhas As New Queue(Of String)({"errada", "segredo"})
-                  Using d As New Dialogos
-                      d.Quando(Of fSenha)(Sub(f)
-                                              f.mPassword.Text = lSenhas.Dequeue()
-                                              f.bOK.PerformClick()
-                                          End Sub)
-                      Assert.True(lMain.OpenSDF(lArquivo, ""))
-                  End Using
+                  Dim lOutro = NovoBanco() ' another file is open meanwhile
+                  ' Picked with the Open button: a wrong password asks again, Cancel gives up and
+                  ' the other file stays open; picking the same file again asks again.
+                  Dim lSenhas As New Queue(Of String)({"errada", "", "segredo"})
+                  For lVez = 1 To 2
+                      Using d As New Dialogos
+                          d.Arquivo(lArquivo)
+                          d.Quando(Of fSenha)(Sub(f)
+                                                  f.mPassword.Text = lSenhas.Dequeue()
+                                                  If f.mPassword.Text = "" Then f.bCancela.PerformClick() Else f.bOK.PerformClick()
+                                              End Sub)
+                          lMain.bOpen.PerformClick()
+                      End Using
+                      Assert.Equal("Connected at " & If(lVez = 1, lOutro, lArquivo), lMain.mStatus_StatusConexao.Text)
+                  Next
                   Assert.Empty(lSenhas)
-                  Assert.Equal("Connected at " & lArquivo, lMain.mStatus_StatusConexao.Text)
                   Assert.Equal({"dados"}, Tabelas())
-
-                  ' Cancel gives up.
-                  Using d As New Dialogos
-                      d.Quando(Of fSenha)(Sub(f) f.bCancela.PerformClick())
-                      Assert.False(lMain.OpenSDF(lArquivo, ""))
-                  End Using
 
                   Dim lTexto = Path.Combine(NovaPasta(), "texto.sdf")
                   File.WriteAllText(lTexto, "This is not a database, just some text.")
                   Using d As New Dialogos
                       Assert.False(lMain.OpenSDF(lTexto, ""))
+                      ' The file that was open is still the one the list works on.
+                      lMain.bRefresh.PerformClick()
                       Assert.Equal({"Erro 004 - Invalid file format"}, d.Mensagens)
                   End Using
+                  Assert.Equal({"dados"}, Tabelas())
               End Sub)
     End Sub
 
@@ -107,7 +109,7 @@ Public Class BancoTests
     Public Sub Drop_AsksFirst_CancelKeepsTheTable_YesDropsIt()
         Rodar(Sub()
                   Dim lMain = Principal()
-                  NovoBanco()
+                  Dim lArquivo = NovoBanco()
                   Executar("create table fica (a int)", "create table [sai]]já] (a int)")
                   lMain.bRefresh.PerformClick()
                   Selecionar("sai]já")
@@ -124,6 +126,15 @@ Public Class BancoTests
                   End Using
                   Assert.Equal({"fica"}, Tabelas())
                   Assert.Equal({"fica"}, Coluna(Ler("select table_name from information_schema.tables"), "table_name"))
+
+                  ' With the file gone, both the drop and the list that follows say so.
+                  File.Delete(lArquivo)
+                  Selecionar("fica")
+                  Using d As New Dialogos("Yes")
+                      lMain.bDrop.PerformClick()
+                      Assert.Equal({"Do you realy want remove the table fica ?", "Erro 005 - It is not possible to drop the file!", "Erro 001 - File can not be accessed"}, d.Mensagens)
+                  End Using
+                  Assert.Empty(Tabelas())
               End Sub)
     End Sub
 

@@ -156,6 +156,25 @@ Public Class Dialogos
         mAcoes(GetType(T)) = Sub(f) pAcao(CType(f, T))
     End Sub
 
+    ''' <summary>Answers the next file dialog (Mono's own dialog window) as a user does: types pArquivo, then Open.</summary>
+    Public Sub Arquivo(ByVal pArquivo As String)
+        mAcoes(GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)) =
+            Sub(f)
+                Dim lControles = Controles(f)
+                lControles.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = pArquivo
+                lControles.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+            End Sub
+    End Sub
+
+    Private Shared Function Controles(ByVal pPai As Control) As List(Of Control)
+        Dim lTodos As New List(Of Control)
+        For Each c As Control In pPai.Controls
+            lTodos.Add(c)
+            lTodos.AddRange(Controles(c))
+        Next
+        Return lTodos
+    End Function
+
     Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not f.Visible OrElse mFeitos.Contains(f) Then Continue For
