@@ -449,9 +449,9 @@ Public Class fEditTable
             Exit Sub
         End If
 
-        ' The duplicate check applies only when adding. A changed field already appears in the
-        ' list under its own name.
-        If mFields.FindStringExact(mFieldName.Text.ToLower.Trim) >= 0 And mControlAdd Then
+        ' A changed field already appears in the list under its own name, so only another
+        ' field's name counts as a duplicate then.
+        If mFields.FindStringExact(mFieldName.Text.ToLower.Trim) >= 0 And (mControlAdd Or mFields.FindStringExact(mFieldName.Text.ToLower.Trim) <> mFields.SelectedIndex) Then
             MessageBox.Show(Erro(9), gNomeAplicativo, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
             mFieldName.SelectAll()
             mFieldName.Focus()
@@ -552,6 +552,7 @@ Public Class fEditTable
                         MessageBox.Show(Erro(18), gNomeAplicativo, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                         mLength.SelectAll()
                         mLength.Focus()
+                        Application.UseWaitCursor = False
                         Exit Sub
                     End If
                 End If
@@ -816,7 +817,7 @@ Public Class fEditTable
                 ' name from Create_Constraint_Name.
                 mMSGUserAlert &= "ALTER TABLE [" & mTableName & "] ADD CONSTRAINT " & """" & Create_Constraint_Name(mTableName, "PK") & """" & " PRIMARY KEY ("
                 For mCount = 0 To mConstraitsADDPKAlterString.Count - 1
-                    mMSGUserAlert &= mConstraitsADDPKAlterString(mCount)
+                    mMSGUserAlert &= "[" & mConstraitsADDPKAlterString(mCount) & "]"
                     If mCount <> mConstraitsADDPKAlterString.Count - 1 Then
                         mMSGUserAlert &= ","
                     End If
@@ -829,7 +830,7 @@ Public Class fEditTable
             If mConstraitsADDUNIQAlterString.Count > 0 Then
                 mMSGUserAlert &= "ALTER TABLE [" & mTableName & "] ADD CONSTRAINT " & """" & Create_Constraint_Name(mTableName, "UNIQ") & """" & " UNIQUE ("
                 For mCount = 0 To mConstraitsADDUNIQAlterString.Count - 1
-                    mMSGUserAlert &= mConstraitsADDUNIQAlterString(mCount)
+                    mMSGUserAlert &= "[" & mConstraitsADDUNIQAlterString(mCount) & "]"
                     If mCount <> mConstraitsADDUNIQAlterString.Count - 1 Then
                         mMSGUserAlert &= ","
                     End If
@@ -917,7 +918,7 @@ Public Class fEditTable
                 mFieldNULL = ""
                 mFieldDefaultValue = ""
                 mSQLAux = ""
-                mFieldNamevb = mFieldCode(0).Trim & " "
+                mFieldNamevb = "[" & mFieldCode(0).Trim & "] "
                 mFieldType = mNomeTipodeDados(CInt(mFieldCode(1))).Trim & " "
                 mFieldLength = mFieldCode(2)
                 If mFieldCode(1) = 11 Or mFieldCode(1) = 12 Or mFieldCode(1) = 13 Or mFieldCode(1) = 14 Then
@@ -950,9 +951,9 @@ Public Class fEditTable
                 End If
 
                 ' Slot 6 decides whether a default is written. The value is always written as a
-                ' quoted string literal.
+                ' quoted string literal, with each ' doubled.
                 If mFieldCode(6) <> 0 Then
-                    mFieldDefaultValue = "DEFAULT '" & mFieldCode(7) & "'"
+                    mFieldDefaultValue = "DEFAULT '" & Replace(mFieldCode(7), "'", "''") & "'"
                 End If
 
                 mSQLAux = mFieldNamevb & " " & mFieldType & " " & mFieldNULL & " " & mFieldDefaultValue
@@ -1020,7 +1021,7 @@ Public Class fEditTable
                 End If
 
                 If mFieldCode(6) <> 0 Then
-                    mAlterString = mAlterString & "DEFAULT '" & mFieldCode(7) & "'"
+                    mAlterString = mAlterString & "DEFAULT '" & Replace(mFieldCode(7), "'", "''") & "'"
                 End If
 
                 EditCampos = mAlterString & ";"
@@ -1035,7 +1036,7 @@ Public Class fEditTable
                 'Default
                 If mFieldCode(7) <> mFieldCode(21) Then
                     If mFieldCode(7).Trim.Length > 0 Then
-                        mAlterString = mAlterString & "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] SET DEFAULT '" & mFieldCode(7) & "';"
+                        mAlterString = mAlterString & "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] SET DEFAULT '" & Replace(mFieldCode(7), "'", "''") & "';"
                     Else
                         mAlterString = mAlterString & "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] DROP DEFAULT;"
                     End If
@@ -1122,17 +1123,17 @@ Public Class fEditTable
         For mCount = 0 To Me.mFields.Items.Count - 1
             mFieldInfo = Split(CStr(CType(mFields.Items(mCount), MeuItemData).Valor), "|")
             If mFieldInfo(5).ToUpper = "TRUE" Then
-                mPrimaryKey = mPrimaryKey & mFieldInfo(0) & ", "
+                mPrimaryKey = mPrimaryKey & "[" & mFieldInfo(0).Trim & "], "
             End If
             If mFieldInfo(4).ToUpper = "TRUE" Then
-                mUnique = mUnique & mFieldInfo(0) & ", "
+                mUnique = mUnique & "[" & mFieldInfo(0).Trim & "], "
             End If
         Next
 
         If mPrimaryKey Like "*, " Then
             mPrimaryKey = Mid(mPrimaryKey, 1, mPrimaryKey.Length - 2)
             ' Example: with id and code both marked as key on table orders, this gives `,
-            ' CONSTRAINT "pk_orders_native.pk" PRIMARY KEY (id, code)`. The Mid call removes the
+            ' CONSTRAINT "pk_orders_native.pk" PRIMARY KEY ([id], [code])`. The Mid call removes the
             ' trailing ", " first.
             mPrimaryKeyOK = mPrimaryKeyOK & ", CONSTRAINT " & """" & "pk_" & pTabela & "_native.pk" & """" & " PRIMARY KEY (" & mPrimaryKey & ")"
         End If
@@ -1301,9 +1302,10 @@ Public Class fEditTable
 
         mFieldinfo = mFields.SelectedItem.ToString
         If MessageBox.Show("Do you want remove the field " & mFieldinfo & " ?", gNomeAplicativo, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.DefaultDesktopOnly) = Windows.Forms.DialogResult.Yes Then
-            ' Removal is queued as SQL only in edit mode. In create mode, the field is just
-            ' dropped from the list.
-            If mEditMode = 0 Then
+            ' Removal is queued as SQL only in edit mode, for a column already in the table. In
+            ' create mode, or for a column added in this session (TECN), the field is just dropped
+            ' from the list.
+            If mEditMode = 0 And Split(CStr(CType(mFields.SelectedItem, MeuItemData).Valor), "|")(13) <> "TECN" Then
 
                 If Verifica_Constraint(gEditTableName.ToLower, mFieldinfo, "PK") Or Verifica_Constraint(gEditTableName.ToLower, mFieldinfo, "UNIQUE") Then
                     If MessageBox.Show("This field belong an Unique and/or Primary Key Constraint, do you want remove this constraints ?", gNomeAplicativo, MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2, MessageBoxOptions.DefaultDesktopOnly) = Windows.Forms.DialogResult.Yes Then

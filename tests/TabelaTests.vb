@@ -42,10 +42,10 @@ Public Class TabelaTests
                                         f.mIdentityInc.Text = "10"
                                         f.mPrimaryKey.Checked = True
                                         f.bAddField.PerformClick()
-                                        Campo(f, "email", "nVarChar", "60")
+                                        Campo(f, "e-mail", "nVarChar", "60")
                                         f.mUnique.Checked = True
                                         f.bAddField.PerformClick()
-                                        Campo(f, "cidade", "nVarChar", "30", "Recife")
+                                        Campo(f, "cidade natal", "nVarChar", "30", "Recife")
                                         f.mNullAllowed.Checked = True
                                         f.bAddField.PerformClick()
                                         f.bGravaTabela.PerformClick()
@@ -54,15 +54,15 @@ Public Class TabelaTests
                   End Using
                   Assert.Equal({"pessoas"}, Tabelas())
 
-                  Executar("insert into pessoas (email) values ('ana@x.br')",
-                           "insert into pessoas (email, cidade) values ('bia@x.br', 'Olinda')")
-                  Dim lDados = Ler("select id, email, cidade from pessoas order by id")
+                  Executar("insert into pessoas ([e-mail]) values ('ana@x.br')",
+                           "insert into pessoas ([e-mail], [cidade natal]) values ('bia@x.br', 'Olinda')")
+                  Dim lDados = Ler("select id, [e-mail], [cidade natal] as cidade from pessoas order by id")
                   Assert.Equal({"100", "110"}, Coluna(lDados, "id"))
                   Assert.Equal({"Recife", "Olinda"}, Coluna(lDados, "cidade"))
-                  Assert.Throws(Of SqlCeException)(Sub() Executar("insert into pessoas (cidade) values ('Natal')"))
-                  ' The key holds, and the catalog reports email under the UNIQUE constraint.
-                  Assert.Throws(Of SqlCeException)(Sub() Executar("insert into pessoas (id, email) values (100, 'cid@x.br')"))
-                  Assert.Contains("email", Coluna(Ler("select k.column_name from INFORMATION_SCHEMA.TABLE_CONSTRAINTS c join INFORMATION_SCHEMA.KEY_COLUMN_USAGE k on c.constraint_name = k.constraint_name where c.constraint_type = 'UNIQUE'"), "column_name"))
+                  Assert.Throws(Of SqlCeException)(Sub() Executar("insert into pessoas ([cidade natal]) values ('Natal')"))
+                  ' The key holds, and the catalog reports e-mail under the UNIQUE constraint.
+                  Assert.Throws(Of SqlCeException)(Sub() Executar("insert into pessoas (id, [e-mail]) values (100, 'cid@x.br')"))
+                  Assert.Contains("e-mail", Coluna(Ler("select k.column_name from INFORMATION_SCHEMA.TABLE_CONSTRAINTS c join INFORMATION_SCHEMA.KEY_COLUMN_USAGE k on c.constraint_name = k.constraint_name where c.constraint_type = 'UNIQUE'"), "column_name"))
               End Sub)
     End Sub
 
@@ -103,10 +103,10 @@ Public Class TabelaTests
     Public Sub Edit_TableWithRows_ChangesAddsRemovesAndKeys()
         Rodar(Sub()
                   NovoBanco()
-                  Executar("create table prod (codigo int not null, nome nvarchar(20), velho nvarchar(10), constraint ""uq_prod_native.uniq"" unique (velho))",
+                  Executar("create table prod (codigo bigint not null, nome nvarchar(20), velho nvarchar(10), constraint ""uq_prod_native.uniq"" unique (velho))",
                            "insert into prod (codigo, nome, velho) values (1, 'caderno', 'a')",
                            "insert into prod (codigo, nome, velho) values (2, 'lápis', 'b')")
-                  Using d As New Dialogos("Yes", "Yes")
+                  Using d As New Dialogos("Yes", "Yes", "Yes")
                       Editor(d, "prod", Sub(f)
                                             Escolher(f, "nome")
                                             f.mLength.Text = "40" : f.mDefaultValue.Text = "sem nome" : f.bAddField.PerformClick()
@@ -116,10 +116,15 @@ Public Class TabelaTests
                                             f.bRemoveField.PerformClick()
                                             Campo(f, "estoque", "Int", "", "0")
                                             f.mNullAllowed.Checked = True : f.bAddField.PerformClick()
+                                            ' A column added and removed before saving is never written.
+                                            Campo(f, "provisorio", "Int") : f.bAddField.PerformClick()
+                                            Escolher(f, "provisorio")
+                                            f.bRemoveField.PerformClick()
                                             f.bGravaTabela.PerformClick()
                                         End Sub)
                       Assert.Equal({"Do you want remove the field velho ?",
-                                    "This field belong an Unique and/or Primary Key Constraint, do you want remove this constraints ?"}, d.Mensagens)
+                                    "This field belong an Unique and/or Primary Key Constraint, do you want remove this constraints ?",
+                                    "Do you want remove the field provisorio ?"}, d.Mensagens)
                   End Using
 
                   Assert.Equal({"caderno", "lápis"}, Coluna(Ler("select nome from prod order by codigo"), "nome"))
