@@ -214,7 +214,7 @@ Partial Class fview
         '
         'mOpenSQLFile
         '
-        Me.mOpenSQLFile.DefaultExt = "SQL Files (*.sql)|*.sql"
+        Me.mOpenSQLFile.DefaultExt = "sql"
         Me.mOpenSQLFile.Filter = "SQL Files (*.sql)|*.sql"
         Me.mOpenSQLFile.Title = "Abrir Arquivo SQL"
         '

@@ -197,7 +197,7 @@ Public Class fview
         Catch lErr As Exception
             lRMsg = "Query Error"
             lBMsg = Color.Red
-            Me.mMensagens.AppendText(Format(Date.Now.Date.Year, "00") & "/" & Format(Date.Now.Date.Month, "00") & "/" & Format(Date.Now.Date.Day, "00") & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & ":" & Format(Date.Now.Second, "00") & "." & Format(Date.Now.Millisecond, "000") & " -  Query Error" & vbNewLine & vbNewLine & vbNewLine)
+            Me.mMensagens.AppendText(Format(Date.Now.Date.Year, "00") & "/" & Format(Date.Now.Date.Month, "00") & "/" & Format(Date.Now.Date.Day, "00") & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & ":" & Format(Date.Now.Second, "00") & "." & Format(Date.Now.Millisecond, "000") & " -  Query Error" & vbNewLine & lErr.Message & vbNewLine & vbNewLine)
         Finally
             ' Each statement overwrites the status bar, so after a multi-statement run it shows
             ' the last statement's outcome.
@@ -232,7 +232,7 @@ Public Class fview
         Catch lErr As Exception
             lRMsg = "Query Error"
             lBMsg = Color.Red
-            Me.mMensagens.AppendText(Format(Date.Now.Date.Year, "00") & "/" & Format(Date.Now.Date.Month, "00") & "/" & Format(Date.Now.Date.Day, "00") & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & ":" & Format(Date.Now.Second, "00") & "." & Format(Date.Now.Millisecond, "000") & " -  Query Error" & vbNewLine & vbNewLine & vbNewLine)
+            Me.mMensagens.AppendText(Format(Date.Now.Date.Year, "00") & "/" & Format(Date.Now.Date.Month, "00") & "/" & Format(Date.Now.Date.Day, "00") & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & ":" & Format(Date.Now.Second, "00") & "." & Format(Date.Now.Millisecond, "000") & " -  Query Error" & vbNewLine & lErr.Message & vbNewLine & vbNewLine)
         Finally
             lEnd = Now
             queryTime = lEnd.Subtract(lStart)
@@ -278,7 +278,7 @@ Public Class fview
             mRDAPWS = gRDAPWS
         End If
 
-        lTemp = RDATableName()
+        lTemp = RDATableName(pCommand)
         ' Pull creates the local table itself and fails if a table with that name already exists,
         ' so any leftover copy is dropped first.
         Del_Temp_Table(lTemp)
@@ -391,13 +391,14 @@ MostraStatus:
             Me.mViewStatusBar.ForeColor = lBMsg
             Me.mViewStatusBar.Text = lTexto
             Conn.Close()
+            rda.Dispose()
         End Try
     End Sub
 
     '** Funções de RDA ("libs")
     Private Function Connect_RDAServer() As Boolean
         Try
-            ' A new RDA object is created per call, and the select path disposes it after Pull.
+            ' A new RDA object is created per call, and each path disposes it after its call.
             rda = New SqlCeRemoteDataAccess
 
             rda.InternetLogin = Me.mInternetUser.Text
@@ -513,10 +514,11 @@ MostraStatus:
         Me.Tabs_Geral.SelectTab(1)
     End Sub
     ''' <summary>
-    ''' Order of choice: the typed local table name, then the word after the first " as ", then the
-    ''' word after the first " from ". Returns "" if none match.
+    ''' Order of choice: the typed local table name, then the word after the first " as " that follows
+    ''' " from " in the statement being pulled, then the word after its first " from ". Returns "" if
+    ''' none match.
     ''' </summary>
-    Private Function RDATableName() As String
+    Private Function RDATableName(ByVal pQuery As String) As String
         Dim lTableName As String
         Dim lTableInFrom As String
 
@@ -525,12 +527,12 @@ MostraStatus:
         End If
 
 
-        lTableName = Between(Me.mBoxQuery.Text, " as ", " ")
+        lTableName = Between(Mid(pQuery, InStr(1, pQuery, " from ", CompareMethod.Text) + 1), " as ", " ")
         If lTableName.ToString.Length > 0 Then
             Return lTableName.ToString
         End If
 
-        lTableInFrom = Between(Me.mBoxQuery.Text, " From ", " ")
+        lTableInFrom = Between(pQuery, " From ", " ")
         If lTableInFrom.ToString.Length > 0 Then
             Return lTableInFrom.ToString
         End If

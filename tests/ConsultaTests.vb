@@ -48,7 +48,9 @@ Public Class ConsultaTests
                   Dim lView = Consulta("select * from nao_existe")
                   Assert.Equal("Query Error", lView.mViewStatusBar.Text)
                   Assert.Equal(Color.Red, lView.mViewStatusBar.ForeColor)
-                  Assert.Equal({" Query Error"}, Mensagens(lView))
+                  ' Messages gives the cause under the error line.
+                  Assert.Equal(" Query Error", Mensagens(lView)(0))
+                  Assert.Contains("nao_existe", lView.mMensagens.Text)
                   Assert.Null(lView.gGrade.DataSource)
               End Sub)
     End Sub

@@ -80,6 +80,13 @@ Public Class RdaTests
                       Dim lLocal = Ler("select id, nome, saldo from clientes_local order by id")
                       Assert.Equal({"Ana", "Bruno"}, Coluna(lLocal, "nome"))
                       Assert.Equal(1234.56D, lLocal.Rows(0)("saldo"))
+
+                      ' With no name typed, each statement names its own table, whatever its line
+                      ' breaks and column aliases.
+                      lView.mLocalTableName.Text = ""
+                      Enviar(lView, "select id, nome as n" & vbLf & "from clientes where id < 3;" & vbLf & "select num" & vbLf & "from pedidos")
+                      Assert.Equal({"Ana", "Bruno"}, Coluna(Ler("select n from clientes order by id"), "n"))
+                      Assert.Equal(2, Ler("select num from pedidos").Rows.Count)
                   Finally
                       Environment.CurrentDirectory = lAntes
                   End Try
