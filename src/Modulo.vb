@@ -29,7 +29,7 @@ Module Modulo
 
 	Public gNomeEmpresa As String = "Welnoren Sistemas"
 	Public gNomeAplicativo As String = "Desktop SDF Manager"
-	Public gNomeAplicativoCompleto As String = "Desktop SDF Manager" & " " & Application.ProductVersion
+	Public gNomeAplicativoCompleto As String = gNomeAplicativo & " " & Application.ProductVersion
 
 	Public gURLEmpresa As String = "http://www.welnoren.com.br"
 	Public gAnoFabricacao As Integer = 2009

@@ -101,7 +101,7 @@ Public Class fMain
         Try
             ' The whole argument string is taken as one file path and no password is passed. Any
             ' other failure here says the file can not be open.
-            Dim linhaComando As String = Command.ToString
+            Dim linhaComando As String = Command()
 
             Dim ArquivoSDF As String = ""
             Dim Senha As String = ""
@@ -500,9 +500,7 @@ Public Class fMain
     End Sub
 
     Private Sub mTabelas_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles mTabelas.KeyPress
-        Dim AscCode As Short = Asc(e.KeyChar)
-        ' 13 is the Enter key.
-        If AscCode = 13 Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.Menu_View()
         End If
     End Sub
