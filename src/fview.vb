@@ -9,7 +9,7 @@ Public Class fview
     ''' gRDA is read once when the form is created; later changes to it do not switch this form's
     ''' mode.
     ''' </summary>
-    Public pRDA As Boolean = gRDA
+    Public mRDA As Boolean = gRDA
     Private m_ColorRTB As clsColorRichTextBox
 
     '*** Queries
@@ -54,7 +54,7 @@ Public Class fview
         m_ColorRTB = New clsColorRichTextBox(Me.mBoxQuery)
 
 
-        If pRDA Then
+        If mRDA Then
             mDownloadOpen.Enabled = True
             mBoxQuery.BackColor = Color.Black
             mBoxQuery.ForeColor = Color.Green
@@ -131,13 +131,13 @@ Public Class fview
                 If Trim(lQueryParts(i)) Like "--*" Or Len(Trim(lQueryParts(i))) = 0 Then 'Comando de comentário (comando que será ignorado pelo SQL CE)
                     'Do nothing
                 ElseIf Not UCase(Trim(lQueryParts(i))) Like "SELECT*" Then    'Se diferente de SELECT para UPDATE, INSERT, etc.
-                    If pRDA Then
+                    If mRDA Then
                         Query_Remote_Command(lQueryParts(i))
                     Else
                         Query_Local_Command(lQueryParts(i))
                     End If
                 Else                              'QUERY É SELECT
-                    If pRDA Then
+                    If mRDA Then
                         Query_Remote_Select(lQueryParts(i))
                     Else
                         Query_Local_Select(lQueryParts(i))
@@ -236,10 +236,9 @@ Public Class fview
         Finally
             lEnd = Now
             queryTime = lEnd.Subtract(lStart)
-            Dim lMsg As String = lRMsg
 
             Me.mViewStatusBar.ForeColor = lBMsg
-            Me.mViewStatusBar.Text = lMsg
+            Me.mViewStatusBar.Text = lRMsg
             Conn.Close()
         End Try
     End Sub
@@ -387,9 +386,8 @@ MostraStatus:
             lRMsg = "Query Error"
             lBMsg = Color.Red
         Finally
-            Dim lTexto As String = lRMsg
             Me.mViewStatusBar.ForeColor = lBMsg
-            Me.mViewStatusBar.Text = lTexto
+            Me.mViewStatusBar.Text = lRMsg
             Conn.Close()
             rda.Dispose()
         End Try
@@ -429,31 +427,30 @@ MostraStatus:
         RunQuery()
     End Sub
     Private Sub Write_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Write.Click
-        Dim lSLQConnectionString As String
+        Dim lSQLFileName As String
 
 
         Me.mSaveSQLFile.Filter = "SQL Files (*.sql)|*.SQL"
         Me.mSaveSQLFile.FileName = ""
         Me.mSaveSQLFile.OverwritePrompt = True
         If Me.mSaveSQLFile.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            lSLQConnectionString = Me.mSaveSQLFile.FileName
+            lSQLFileName = Me.mSaveSQLFile.FileName
             ' The check is case-insensitive: "notes" becomes "notes.sql", while "notes.SQL" is
             ' kept.
-            If Not UCase(lSLQConnectionString) Like "*.SQL" Then lSLQConnectionString = lSLQConnectionString & ".sql"
-            If System.IO.File.Exists(lSLQConnectionString) Then
+            If Not UCase(lSQLFileName) Like "*.SQL" Then lSQLFileName = lSQLFileName & ".sql"
+            If System.IO.File.Exists(lSQLFileName) Then
                 ' The file is deleted first because WriteAllText is called with append = True.
-                Kill(lSLQConnectionString)
+                Kill(lSQLFileName)
             End If
 
-            My.Computer.FileSystem.WriteAllText(lSLQConnectionString, Me.mBoxQuery.Text, True)
+            My.Computer.FileSystem.WriteAllText(lSQLFileName, Me.mBoxQuery.Text, True)
         End If
     End Sub
     Private Sub bRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bRead.Click
         If Me.mOpenSQLFile.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            Dim lSLQConnectionString As String = Me.mOpenSQLFile.FileName
+            Dim lSQLFileName As String = Me.mOpenSQLFile.FileName
 
-            lSLQConnectionString = Me.mOpenSQLFile.FileName
-            Me.mBoxQuery.Text = My.Computer.FileSystem.ReadAllText(lSLQConnectionString)
+            Me.mBoxQuery.Text = My.Computer.FileSystem.ReadAllText(lSQLFileName)
         End If
     End Sub
 
@@ -498,7 +495,7 @@ MostraStatus:
     ''' <summary>
     ''' KeyPreview is on, so F5, F10 and Escape reach the form whichever control has focus.
     ''' </summary>
-    Private Sub fview_Keypress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub fview_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         If e.KeyCode = Keys.F5 Then
             RunQuery()
@@ -523,18 +520,18 @@ MostraStatus:
         Dim lTableInFrom As String
 
         If Me.mLocalTableName.Text.Length > 0 Then
-            Return Me.mLocalTableName.Text.ToString.Trim
+            Return Me.mLocalTableName.Text.Trim
         End If
 
 
         lTableName = Between(Mid(pQuery, InStr(1, pQuery, " from ", CompareMethod.Text) + 1), " as ", " ")
-        If lTableName.ToString.Length > 0 Then
-            Return lTableName.ToString
+        If lTableName.Length > 0 Then
+            Return lTableName
         End If
 
         lTableInFrom = Between(pQuery, " From ", " ")
-        If lTableInFrom.ToString.Length > 0 Then
-            Return lTableInFrom.ToString
+        If lTableInFrom.Length > 0 Then
+            Return lTableInFrom
         End If
 
         Return ""
