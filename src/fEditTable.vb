@@ -9,13 +9,13 @@ Public Class fEditTable
     Public mConstraitsDropAlterString As New ArrayList
     Public mConstraitsADDUNIQAlterString As New ArrayList
 
-    Private Sub fNovaTable_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub fEditTable_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so the form receives F10 and Escape before the focused control does.
         If e.KeyCode = Keys.F10 Or e.KeyCode = Keys.Escape Then
             Call bCreateTableCancel_Click(sender, e)
         End If
     End Sub
-    Private Sub fNovaTable_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub fEditTable_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Text = gNomeAplicativo
 
         ' Array positions are the type codes stored in slot 1 of each field code. EditCampos reads
@@ -575,8 +575,6 @@ Public Class fEditTable
             ' Changing a field replaces its list item in place. Adding a field appends an item and
             ' clears the editor for the next one.
             If Not mControlAdd Then
-                Dim mFieldToModify As String
-                mFieldToModify = mFields.SelectedItem.ToString
                 mFields.Items(mFields.SelectedIndex) = New MeuItemData(mNewFieldCode, mFieldName.Text.ToLower.Trim)
             Else
                 mFields.Items.Add(New MeuItemData(mNewFieldCode, mFieldName.Text.ToLower.Trim))
@@ -799,47 +797,47 @@ Public Class fEditTable
                 End If
             Next
 
-            Dim mMSGUserAlert As String
-            mMSGUserAlert = ""
+            Dim mSQLConstraints As String
+            mSQLConstraints = ""
             ' These lists are filled only by the TECA branch of EditCampos, so they must be read
             ' after the loop above. Drops are written before adds, so a key can be moved from one
             ' column to another in a single save.
             If mConstraitsDropAlterString.Count > 0 Then
                 For mCount = 0 To mConstraitsDropAlterString.Count - 1
-                    mMSGUserAlert &= "ALTER TABLE [" & mTableName & "] DROP CONSTRAINT " & """" & mConstraitsDropAlterString(mCount) & """"c & ";"
+                    mSQLConstraints &= "ALTER TABLE [" & mTableName & "] DROP CONSTRAINT " & """" & mConstraitsDropAlterString(mCount) & """"c & ";"
                 Next
             End If
-            mSQLListFields += mMSGUserAlert
+            mSQLListFields += mSQLConstraints
 
-            mMSGUserAlert = ""
+            mSQLConstraints = ""
             If mConstraitsADDPKAlterString.Count > 0 Then
                 ' All columns newly marked as primary key go into one constraint, with a fresh
                 ' name from Create_Constraint_Name.
-                mMSGUserAlert &= "ALTER TABLE [" & mTableName & "] ADD CONSTRAINT " & """" & Create_Constraint_Name(mTableName, "PK") & """" & " PRIMARY KEY ("
+                mSQLConstraints &= "ALTER TABLE [" & mTableName & "] ADD CONSTRAINT " & """" & Create_Constraint_Name(mTableName, "PK") & """" & " PRIMARY KEY ("
                 For mCount = 0 To mConstraitsADDPKAlterString.Count - 1
-                    mMSGUserAlert &= "[" & mConstraitsADDPKAlterString(mCount) & "]"
+                    mSQLConstraints &= "[" & mConstraitsADDPKAlterString(mCount) & "]"
                     If mCount <> mConstraitsADDPKAlterString.Count - 1 Then
-                        mMSGUserAlert &= ","
+                        mSQLConstraints &= ","
                     End If
                 Next
-                mMSGUserAlert &= ");"
+                mSQLConstraints &= ");"
             End If
-            mSQLListFields += mMSGUserAlert
+            mSQLListFields += mSQLConstraints
 
-            mMSGUserAlert = ""
+            mSQLConstraints = ""
             If mConstraitsADDUNIQAlterString.Count > 0 Then
-                mMSGUserAlert &= "ALTER TABLE [" & mTableName & "] ADD CONSTRAINT " & """" & Create_Constraint_Name(mTableName, "UNIQ") & """" & " UNIQUE ("
+                mSQLConstraints &= "ALTER TABLE [" & mTableName & "] ADD CONSTRAINT " & """" & Create_Constraint_Name(mTableName, "UNIQ") & """" & " UNIQUE ("
                 For mCount = 0 To mConstraitsADDUNIQAlterString.Count - 1
-                    mMSGUserAlert &= "[" & mConstraitsADDUNIQAlterString(mCount) & "]"
+                    mSQLConstraints &= "[" & mConstraitsADDUNIQAlterString(mCount) & "]"
                     If mCount <> mConstraitsADDUNIQAlterString.Count - 1 Then
-                        mMSGUserAlert &= ","
+                        mSQLConstraints &= ","
                     End If
                 Next
-                mMSGUserAlert &= ");"
+                mSQLConstraints &= ");"
             End If
-            mSQLListFields += mMSGUserAlert
+            mSQLListFields += mSQLConstraints
 
-            mMSGUserAlert = ""
+            mSQLConstraints = ""
         End If
 
         mSQLOK = True
@@ -928,19 +926,19 @@ Public Class fEditTable
                 ' Identity is written only for Int (code 0) with slot 10 set to 1. An empty seed
                 ' or increment becomes 1, which gives IDENTITY(1, 1).
                 If mFieldCode(1) = 0 And mFieldCode(10) = 1 Then
-                    If mFieldCode(11).ToString.Length < 1 Then
+                    If mFieldCode(11).Length < 1 Then
                         mFieldCode(11) = 1
                     End If
-                    If mFieldCode(12).ToString.Length < 1 Then
+                    If mFieldCode(12).Length < 1 Then
                         mFieldCode(12) = 1
                     End If
                     mFieldType = mFieldType & "IDENTITY(" & mFieldCode(11) & ", " & mFieldCode(12) & ") "
                 End If
 
                 If mFieldCode(1) = 2 Then
-                    If mFieldCode(8).ToString.Length > 0 Then
+                    If mFieldCode(8).Length > 0 Then
                         mFieldType = mFieldType & "(" & mFieldCode(8)
-                        If mFieldCode(9).ToString.Length > 0 Then
+                        If mFieldCode(9).Length > 0 Then
                             mFieldType = mFieldType & ", " & mFieldCode(9)
                         End If
                         mFieldType = mFieldType & ") "
@@ -996,10 +994,10 @@ Public Class fEditTable
                 'IDENTITY(1,1) 
 
                 If mFieldCode(1) = 0 And mFieldCode(10) = 1 Then
-                    If mFieldCode(11).ToString.Length < 1 Then
+                    If mFieldCode(11).Length < 1 Then
                         mFieldCode(11) = 1
                     End If
-                    If mFieldCode(12).ToString.Length < 1 Then
+                    If mFieldCode(12).Length < 1 Then
                         mFieldCode(12) = 1
                     End If
                     mAlterString = mAlterString & "IDENTITY(" & mFieldCode(11) & ", " & mFieldCode(12) & ") "
@@ -1007,10 +1005,9 @@ Public Class fEditTable
 
 
                 If mFieldCode(1) = 2 Then
-                    mAlterString = mAlterString & ""
-                    If mFieldCode(8).ToString.Length > 0 Then
+                    If mFieldCode(8).Length > 0 Then
                         mAlterString = mAlterString & "(" & mFieldCode(8)
-                        If mFieldCode(9).ToString.Length > 0 Then
+                        If mFieldCode(9).Length > 0 Then
                             mAlterString = mAlterString & ", " & mFieldCode(9)
                         End If
                         mAlterString = mAlterString & ") "
@@ -1059,9 +1056,9 @@ Public Class fEditTable
                 'Decimal
                 If mFieldCode(1) = 2 Then
                     mAlterString = mAlterString & "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] NUMERIC"
-                    If mFieldCode(8).ToString.Length > 0 Then
+                    If mFieldCode(8).Length > 0 Then
                         mAlterString = mAlterString & "(" & mFieldCode(8)
-                        If mFieldCode(9).ToString.Length > 0 Then
+                        If mFieldCode(9).Length > 0 Then
                             mAlterString = mAlterString & ", " & mFieldCode(9)
                         End If
                         mAlterString = mAlterString & ")"
@@ -1102,10 +1099,10 @@ Public Class fEditTable
                 If mFieldCode(3) <> mFieldCode(17) Then
                     If mFieldCode(3).ToLower = "true" Then
                         'ALTER TABLE [Departments] ALTER COLUMN [DeptName] nChar(155); 
-                        mAlterString &= "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] " & mNomeTipodeDados(CInt(mFieldCode(1))).Trim & IIf(mFieldCode(2).ToString.Length > 0, "(" & mFieldCode(2) & ")", "") & " NULL; "
+                        mAlterString &= "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] " & mNomeTipodeDados(CInt(mFieldCode(1))).Trim & IIf(mFieldCode(2).Length > 0, "(" & mFieldCode(2) & ")", "") & " NULL; "
                     Else
                         'ALTER TABLE [Departments] ALTER COLUMN [DeptName] nChar(155) NOT NULL;
-                        mAlterString &= "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] " & mNomeTipodeDados(CInt(mFieldCode(1))).Trim & IIf(mFieldCode(2).ToString.Length > 0, "(" & mFieldCode(2) & ")", "") & " NOT NULL; "
+                        mAlterString &= "ALTER TABLE [" & pTable & "] ALTER COLUMN [" & mFieldCode(0) & "] " & mNomeTipodeDados(CInt(mFieldCode(1))).Trim & IIf(mFieldCode(2).Length > 0, "(" & mFieldCode(2) & ")", "") & " NOT NULL; "
                     End If
                 End If
 
