@@ -1,4 +1,4 @@
-''' <summary>Jobs 5 to 9: create and open a database, list, drop and view its tables.</summary>
+''' <summary>Create and open a database, list, drop and view its tables.</summary>
 Public Class BancoTests
 
     <Fact>

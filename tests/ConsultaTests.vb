@@ -1,4 +1,4 @@
-''' <summary>Job 10: the query window (fview) on the open database.</summary>
+''' <summary>The query window (fview) on the open database.</summary>
 Public Class ConsultaTests
 
     ''' <summary>Opens the query window as the Query button does and runs pTexto with Run.</summary>

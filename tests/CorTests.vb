@@ -1,4 +1,4 @@
-''' <summary>Job 10: the query box colours SQL keywords as the text changes.</summary>
+''' <summary>The query box colours SQL keywords as the text changes.</summary>
 Public Class CorTests
 
     <Fact>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 1 to 4 and 16: the start behind the trial check, registration, trial extension, About and Exit.</summary>
+''' <summary>The start behind the trial check, registration, trial extension, About and Exit.</summary>
 Public Class InicioTests
 
     <Fact>

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Jobs 13 to 15: Remote Data Access in fview opened in remote mode: templates kept in the
-''' registry, pull from and submit to the PostgreSQL server of /tmp/pgsetup.sh (rda/rda, rdatest).
+''' Remote Data Access in fview opened in remote mode: templates kept in the
+''' registry, pull from and submit to the PostgreSQL server of .ci/postgres.sh (rda/rda, rdatest).
 ''' </summary>
 Public Class RdaTests
 

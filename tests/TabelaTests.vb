@@ -1,4 +1,4 @@
-''' <summary>Jobs 11 and 12: create a table and edit a table's structure in fEditTable.</summary>
+''' <summary>Create a table and edit a table's structure in fEditTable.</summary>
 Public Class TabelaTests
 
     ''' <summary>Starts a new field in the editor, as New Field and typing do.</summary>
