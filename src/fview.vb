@@ -234,9 +234,6 @@ Public Class fview
             lBMsg = Color.Red
             Me.mMensagens.AppendText(Format(Date.Now.Date.Year, "00") & "/" & Format(Date.Now.Date.Month, "00") & "/" & Format(Date.Now.Date.Day, "00") & " " & Format(Date.Now.Hour, "00") & ":" & Format(Date.Now.Minute, "00") & ":" & Format(Date.Now.Second, "00") & "." & Format(Date.Now.Millisecond, "000") & " -  Query Error" & vbNewLine & lErr.Message & vbNewLine & vbNewLine)
         Finally
-            lEnd = Now
-            queryTime = lEnd.Subtract(lStart)
-
             Me.mViewStatusBar.ForeColor = lBMsg
             Me.mViewStatusBar.Text = lRMsg
             Conn.Close()
